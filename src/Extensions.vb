@@ -6,6 +6,7 @@ Module Extensions
     ''' example (3,7) becomes (7,3). The point is passed by value, so the caller's variable is never
     ''' modified.
     ''' </summary>
+    <Extension()>
     Function SwapIf(p As Point, condition As Boolean) As Point
         If (condition) Then
             p = New Point(p.Y, p.X)
@@ -13,6 +14,7 @@ Module Extensions
         Return p
     End Function
 
+    <Extension()>
     Public Function Name(altPP As Process) As String
         Try
             ' Takes the title text before the first " - ", so "Notes.txt - Editor" gives
@@ -24,6 +26,7 @@ Module Extensions
         End Try
     End Function
 
+    <Extension()>
     Public Function Path(This As Process) As String
         Dim Result As String = ""
         ' Version 6 or later queries the image path through a limited-access handle. Result stays
@@ -48,6 +51,7 @@ Module Extensions
         Return Result
     End Function
 
+    <Extension()>
     Public Function GetIcon(This As Process) As Icon
         ' Static, so it persists across calls and is shared by all processes; entries are keyed by
         ' executable path and never removed.
@@ -66,6 +70,7 @@ Module Extensions
         End Try
     End Function
 
+    <Extension()>
     Public Function GetWindowClass(pp As Process) As String
         ' The buffer and the count passed to GetClassName are both 256, so longer class names are
         ' cut to fit.
