@@ -59,7 +59,7 @@ Public Class frmMain
         sender.DropDownItems.Add(New ToolStripMenuItem("Someone", Nothing, AddressOf SelectAlt_Click) With {.Tag = Nothing, .Checked = mm.targetProcess Is Nothing})
 
         For Each p In listProcesses()
-            sender.DropDownItems.Add(New ToolStripMenuItem(p.Name, p.GetIcon?.ToBitmap, AddressOf SelectAlt_Click) With {.Tag = p, .Checked = mm.targetProcess?.Id = p.Id})
+            sender.DropDownItems.Add(New ToolStripMenuItem(p.Name, p.GetIcon?.ToBitmap, AddressOf SelectAlt_Click) With {.Tag = p, .Checked = If(mm.targetProcess?.Id = p.Id, False)})
         Next
     End Sub
 
