@@ -22,9 +22,9 @@ static void refresh(void)
     for (int dy = -SIGHT; dy <= SIGHT; dy++)
         for (int dx = -SIGHT; dx <= SIGHT; dx++) {
             int x = pos[0] + dx, y = pos[1] + dy;
-            int seen = x >= 0 && x < 256 && y >= 0 && y < 256 && dx * dx + dy * dy <= SIGHT * SIGHT;
-            tiles[dy + SIGHT][dx + SIGHT].sprite = seen ? world[x][y] : 0;
-            tiles[dy + SIGHT][dx + SIGHT].flags = seen ? 16 : 0;
+            int inWorld = x >= 0 && x < 256 && y >= 0 && y < 256;
+            tiles[dy + SIGHT][dx + SIGHT].sprite = inWorld ? world[x][y] : 0;
+            tiles[dy + SIGHT][dx + SIGHT].flags = inWorld && dx * dx + dy * dy <= SIGHT * SIGHT ? 16 : 0;
         }
 }
 

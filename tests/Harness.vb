@@ -8,6 +8,7 @@ Imports PentaChrome.My
 ''' </summary>
 Module Harness
     Private ReadOnly work As New BlockingCollection(Of Action)
+    Private ReadOnly clients As New List(Of Process)
 
     Sub New()
         Dim ui As New Thread(Sub()
@@ -19,7 +20,10 @@ Module Harness
         ui.Start()
     End Sub
 
-    ''' <summary>Runs body on the UI thread with the settings at their defaults, and waits for it.</summary>
+    ''' <summary>
+    ''' Runs body on the UI thread with the settings at their defaults, and waits for it; then
+    ''' closes the forms and ends the clients that it started.
+    ''' </summary>
     Sub OnUi(body As Action)
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim()
@@ -33,6 +37,8 @@ Module Harness
                          For Each f In Application.OpenForms.Cast(Of Form).ToList()
                              f.Close()
                          Next
+                         clients.ForEach(AddressOf [End])
+                         clients.Clear()
                          done.Set()
                      End Sub)
             done.Wait()
@@ -70,10 +76,15 @@ Module Harness
         MySettings.Default.memFlagsOffset = CInt(offsets("flagsOff")(1))
         MySettings.Default.memMapXoffset = CInt(offsets("offsetXY")(1))
         MySettings.Default.memMapYoffset = CInt(offsets("offsetXY")(2))
-        client.StandardInput.WriteLine(x & " " & y)
-        client.StandardInput.Flush()
+        clients.Add(client)
+        MoveTo(client, x, y)
         Return client
     End Function
+
+    Sub MoveTo(client As Process, x As Integer, y As Integer)
+        client.StandardInput.WriteLine(x & " " & y)
+        client.StandardInput.Flush()
+    End Sub
 
     Sub [End](client As Process)
         If Not client.HasExited Then client.Kill()

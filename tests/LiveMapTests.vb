@@ -1,7 +1,7 @@
 Imports PentaChrome.My
 
 Public Class LiveMapTests
-    ''' <summary>The colour of tile x,y in the picture of the zone 4 section that starts at 64,64, at zoom 4.</summary>
+    ''' <summary>The colour of tile x,y in the picture of the zone 4 section that starts at start,start, at zoom 4.</summary>
     Private Shared Function Tile(main As frmMain, x As Integer, y As Integer, Optional start As Integer = 64) As Integer
         Return CType(main.BackgroundImage, Bitmap).GetPixel((x - start) * 4 + 2, (y - start) * 4 + 2).ToArgb()
     End Function
@@ -10,22 +10,18 @@ Public Class LiveMapTests
     Sub MarksPentsDropsAndThePlayerAroundHim()
         OnUi(Sub()
                  Dim client = StartClient("moac", 100, 100, "103 100 22043", "100 103 22047", "95 98 22052", "97 104 22048", "105 95 22053", "90 100 22045", "101 99 10120")
-                 Try
-                     Dim main = MyProject.Forms.frmMain
-                     main.Show()
-                     Assert.True(WaitFor(Function() main.ClientSize = New Size(260, 260)))
-                     Assert.Equal("Penta " & client.Name, main.Text)
-                     Assert.Equal(Color.Red.ToArgb(), Tile(main, 104, 100))
-                     Assert.Equal(Color.Red.ToArgb(), Tile(main, 100, 104))
-                     Assert.Equal(Color.Lime.ToArgb(), Tile(main, 95, 98))
-                     Assert.Equal(Color.Lime.ToArgb(), Tile(main, 97, 105))
-                     Assert.Equal(Color.Blue.ToArgb(), Tile(main, 105, 95))
-                     Assert.Equal(Color.Blue.ToArgb(), Tile(main, 91, 100))
-                     Assert.Equal(Color.Yellow.ToArgb(), Tile(main, 101, 99))
-                     Assert.Equal(Color.Magenta.ToArgb(), Tile(main, 100, 100))
-                 Finally
-                     [End](client)
-                 End Try
+                 Dim main = MyProject.Forms.frmMain
+                 main.Show()
+                 Assert.True(WaitFor(Function() main.ClientSize = New Size(260, 260)))
+                 Assert.Equal("Penta " & client.Name, main.Text)
+                 Assert.Equal(Color.Red.ToArgb(), Tile(main, 104, 100))
+                 Assert.Equal(Color.Red.ToArgb(), Tile(main, 100, 104))
+                 Assert.Equal(Color.Lime.ToArgb(), Tile(main, 95, 98))
+                 Assert.Equal(Color.Lime.ToArgb(), Tile(main, 97, 105))
+                 Assert.Equal(Color.Blue.ToArgb(), Tile(main, 105, 95))
+                 Assert.Equal(Color.Blue.ToArgb(), Tile(main, 91, 100))
+                 Assert.Equal(Color.Yellow.ToArgb(), Tile(main, 101, 99))
+                 Assert.Equal(Color.Magenta.ToArgb(), Tile(main, 100, 100))
              End Sub)
     End Sub
 
@@ -33,24 +29,18 @@ Public Class LiveMapTests
     Sub DrawsNothingForNoPositionOrOneOutOfRangeAndSkipsTilesOutOfSight()
         OnUi(Sub()
                  Dim client = StartClient("moac", 0, 0, "160 160 22051", "150 160 22051")
-                 Try
-                     Dim main = MyProject.Forms.frmMain
-                     main.Show()
-                     Dim pent = main.BackgroundImage
-                     WaitFor(Function() False, 1000)
-                     Assert.Same(pent, main.BackgroundImage)
-                     client.StandardInput.WriteLine("300 20")
-                     client.StandardInput.Flush()
-                     WaitFor(Function() False, 1000)
-                     Assert.Same(pent, main.BackgroundImage)
-                     client.StandardInput.WriteLine("150 150")
-                     client.StandardInput.Flush()
-                     Assert.True(WaitFor(Function() main.BackgroundImage IsNot pent))
-                     Assert.Equal(Color.Red.ToArgb(), Tile(main, 150, 160, 128))
-                     Assert.NotEqual(Color.Red.ToArgb(), Tile(main, 160, 160, 128))
-                 Finally
-                     [End](client)
-                 End Try
+                 Dim main = MyProject.Forms.frmMain
+                 main.Show()
+                 Dim pent = main.BackgroundImage
+                 WaitFor(Function() False, 1000)
+                 Assert.Same(pent, main.BackgroundImage)
+                 MoveTo(client, 300, 20)
+                 WaitFor(Function() False, 1000)
+                 Assert.Same(pent, main.BackgroundImage)
+                 MoveTo(client, 150, 150)
+                 Assert.True(WaitFor(Function() main.BackgroundImage IsNot pent))
+                 Assert.Equal(Color.Red.ToArgb(), Tile(main, 150, 160, 128))
+                 Assert.NotEqual(Color.Red.ToArgb(), Tile(main, 160, 160, 128))
              End Sub)
     End Sub
 
@@ -72,32 +62,27 @@ Public Class LiveMapTests
         OnUi(Sub()
                  Dim first = StartClient("moac", 100, 100)
                  Dim second = StartClient("new", 100, 100)
-                 Try
-                     Dim main = MyProject.Forms.frmMain
-                     main.Show()
-                     Dim items = Function()
-                                     main.ctMenu.Show(main, Point.Empty)
-                                     main.SelectAltToolStripMenuItem.ShowDropDown()
-                                     Return main.SelectAltToolStripMenuItem.DropDownItems.Cast(Of ToolStripMenuItem).ToList()
-                                 End Function
-                     Assert.Equal("Penta Someone", main.Text)
-                     Dim listed = items()
-                     Assert.Equal("Someone", listed(0).Text)
-                     Assert.Equal({"moac", "new"}, listed.Skip(1).Select(Function(i) CType(i.Tag, Process).ProcessName).OrderBy(Function(n) n))
-                     Dim chosen = listed.Single(Function(i) i.Tag IsNot Nothing AndAlso CType(i.Tag, Process).Id = second.Id)
-                     Assert.NotNull(chosen.Image)
-                     chosen.PerformClick()
-                     Assert.True(WaitFor(Function() main.ClientSize = New Size(260, 260)))
-                     Assert.True(main.tmrTick.Enabled)
-                     listed = items()
-                     Assert.Equal(second.Id, CType(listed.Single(Function(i) i.Checked).Tag, Process).Id)
-                     listed(0).PerformClick()
-                     Assert.Equal("Penta Someone", main.Text)
-                     Assert.False(main.tmrTick.Enabled)
-                 Finally
-                     [End](first)
-                     [End](second)
-                 End Try
+                 Dim main = MyProject.Forms.frmMain
+                 main.Show()
+                 Dim items = Function()
+                                 main.ctMenu.Show(main, Point.Empty)
+                                 main.SelectAltToolStripMenuItem.ShowDropDown()
+                                 Return main.SelectAltToolStripMenuItem.DropDownItems.Cast(Of ToolStripMenuItem).ToList()
+                             End Function
+                 Assert.Equal("Penta Someone", main.Text)
+                 Dim listed = items()
+                 Assert.Equal("Someone", listed(0).Text)
+                 Assert.Equal({"moac", "new"}, listed.Skip(1).Select(Function(i) CType(i.Tag, Process).ProcessName).OrderBy(Function(n) n))
+                 Dim chosen = listed.Single(Function(i) i.Tag IsNot Nothing AndAlso CType(i.Tag, Process).Id = second.Id)
+                 Assert.NotNull(chosen.Image)
+                 chosen.PerformClick()
+                 Assert.True(WaitFor(Function() main.ClientSize = New Size(260, 260)))
+                 Assert.True(main.tmrTick.Enabled)
+                 listed = items()
+                 Assert.Equal(second.Id, CType(listed.Single(Function(i) i.Checked).Tag, Process).Id)
+                 listed(0).PerformClick()
+                 Assert.Equal("Penta Someone", main.Text)
+                 Assert.False(main.tmrTick.Enabled)
              End Sub)
     End Sub
 End Class

@@ -26,22 +26,18 @@ Public Class MenuTests
                  MySettings.Default.zoom = 2
                  MySettings.Default.ExtHellAll = True
                  Dim client = StartClient("moac", 150, 100)
-                 Try
-                     Dim main = MyProject.Forms.frmMain
-                     main.Show()
-                     Assert.True(WaitFor(Function() main.ClientSize = New Size(130, 130)))
-                     main.HellExtendedToolStripMenuItem.PerformClick()
-                     Assert.Equal(34, MySettings.Default.zone)
-                     Assert.Equal(New Size(220, 374), main.ClientSize)
-                     main.ctMenu.Show(main, Point.Empty)
-                     main.ZoneToolStripMenuItem.ShowDropDown()
-                     For Each item As ToolStripMenuItem In main.ZoneToolStripMenuItem.DropDownItems
-                         Assert.Equal(item Is main.HellExtendedToolStripMenuItem, item.Checked)
-                         Assert.Equal(item Is main.HellExtendedToolStripMenuItem, item.Image IsNot Nothing)
-                     Next
-                 Finally
-                     [End](client)
-                 End Try
+                 Dim main = MyProject.Forms.frmMain
+                 main.Show()
+                 Assert.True(WaitFor(Function() main.ClientSize = New Size(130, 130)))
+                 main.HellExtendedToolStripMenuItem.PerformClick()
+                 Assert.Equal(34, MySettings.Default.zone)
+                 Assert.Equal(New Size(220, 374), main.ClientSize)
+                 main.ctMenu.Show(main, Point.Empty)
+                 main.ZoneToolStripMenuItem.ShowDropDown()
+                 For Each item As ToolStripMenuItem In main.ZoneToolStripMenuItem.DropDownItems
+                     Assert.Equal(item Is main.HellExtendedToolStripMenuItem, item.Checked)
+                     Assert.Equal(item Is main.HellExtendedToolStripMenuItem, item.Image IsNot Nothing)
+                 Next
              End Sub)
     End Sub
 
@@ -72,24 +68,19 @@ Public Class MenuTests
     Sub ClearTurnsThoseMarksBackToGrey()
         OnUi(Sub()
                  Dim client = StartClient("moac", 30, 30, "30 34 22051", "25 28 22052", "35 25 22053")
-                 Try
-                     Dim main = MyProject.Forms.frmMain
-                     main.Show()
-                     Assert.True(WaitFor(Function() main.BackgroundImage.Width = 256 AndAlso Tile(main, 30, 30) = Color.Magenta.ToArgb()))
-                     client.StandardInput.WriteLine("50 50")
-                     client.StandardInput.Flush()
-                     Assert.True(WaitFor(Function() Tile(main, 50, 50) = Color.Magenta.ToArgb()))
-                     Assert.Equal(Color.Red.ToArgb(), Tile(main, 30, 34))
-                     Dim grey = Color.FromArgb(190, 190, 190).ToArgb()
-                     main.RedPentsToolStripMenuItem.PerformClick()
-                     Assert.True(WaitFor(Function() Tile(main, 30, 34) = grey))
-                     Assert.Equal(Color.Lime.ToArgb(), Tile(main, 25, 28))
-                     Assert.Equal(Color.Blue.ToArgb(), Tile(main, 35, 25))
-                     main.AllPentsToolStripMenuItem.PerformClick()
-                     Assert.True(WaitFor(Function() Tile(main, 25, 28) = grey AndAlso Tile(main, 35, 25) = grey))
-                 Finally
-                     [End](client)
-                 End Try
+                 Dim main = MyProject.Forms.frmMain
+                 main.Show()
+                 Assert.True(WaitFor(Function() main.BackgroundImage.Width = 256 AndAlso Tile(main, 30, 30) = Color.Magenta.ToArgb()))
+                 MoveTo(client, 50, 50)
+                 Assert.True(WaitFor(Function() Tile(main, 50, 50) = Color.Magenta.ToArgb()))
+                 Assert.Equal(Color.Red.ToArgb(), Tile(main, 30, 34))
+                 Dim grey = Color.FromArgb(190, 190, 190).ToArgb()
+                 main.RedPentsToolStripMenuItem.PerformClick()
+                 Assert.True(WaitFor(Function() Tile(main, 30, 34) = grey))
+                 Assert.Equal(Color.Lime.ToArgb(), Tile(main, 25, 28))
+                 Assert.Equal(Color.Blue.ToArgb(), Tile(main, 35, 25))
+                 main.AllPentsToolStripMenuItem.PerformClick()
+                 Assert.True(WaitFor(Function() Tile(main, 25, 28) = grey AndAlso Tile(main, 35, 25) = grey))
              End Sub)
     End Sub
 

@@ -72,44 +72,40 @@ Public Class SettingsTests
     Sub OkSavesEverySettingAndAppliesIt()
         OnUi(Sub()
                  Dim client = StartClient("moac", 40, 150)
-                 Try
-                     Dim main = MyProject.Forms.frmMain
-                     main.Show()
-                     Assert.True(WaitFor(Function() main.ClientSize = New Size(256, 260)))
-                     WaitFor(Function() False, 1000)
-                     Dim mapOnScreen = main.PointToScreen(Point.Empty)
-                     Dim dlg = OpenSettings(main)
-                     dlg.chkTitlebar.Checked = False
-                     dlg.chkTopMost.Checked = True
-                     dlg.chkExtHellAll.Checked = True
-                     dlg.chkRot.Checked = True
-                     dlg.chkSwapXY.Checked = True
-                     dlg.cmbOpacity.SelectedIndex = 3
-                     dlg.btnOk.PerformClick()
-                     Assert.False(dlg.Visible)
-                     Assert.Equal(FormBorderStyle.None, main.FormBorderStyle)
-                     WaitFor(Function() False, 1000)
-                     Assert.Equal(mapOnScreen, main.PointToScreen(Point.Empty))
-                     Assert.Equal(0.85, main.Opacity, 2)
-                     Assert.True(main.TopMost)
+                 Dim main = MyProject.Forms.frmMain
+                 main.Show()
+                 Assert.True(WaitFor(Function() main.ClientSize = New Size(256, 260)))
+                 WaitFor(Function() False, 1000)
+                 Dim mapOnScreen = main.PointToScreen(Point.Empty)
+                 Dim dlg = OpenSettings(main)
+                 dlg.chkTitlebar.Checked = False
+                 dlg.chkTopMost.Checked = True
+                 dlg.chkExtHellAll.Checked = True
+                 dlg.chkRot.Checked = True
+                 dlg.chkSwapXY.Checked = True
+                 dlg.cmbOpacity.SelectedIndex = 3
+                 dlg.btnOk.PerformClick()
+                 Assert.False(dlg.Visible)
+                 Assert.Equal(FormBorderStyle.None, main.FormBorderStyle)
+                 WaitFor(Function() False, 1000)
+                 Assert.Equal(mapOnScreen, main.PointToScreen(Point.Empty))
+                 Assert.Equal(0.85, main.Opacity, 2)
+                 Assert.True(main.TopMost)
 
-                     Dim saved As New MySettings()
-                     Assert.Equal({MySettings.Default.memX, MySettings.Default.memIsprite, 4, 8, 21}, {saved.memX, saved.memIsprite, saved.memFlagsOffset, saved.memMapXoffset, saved.memMapYoffset})
-                     Assert.Equal({True, False, True, True, True}, {saved.TopMost, saved.Titlebar, saved.ExtHellAll, saved.rotate90, saved.SwapXY})
-                     Assert.Equal(0.85, saved.opacity)
+                 Dim saved As New MySettings()
+                 Assert.Equal({MySettings.Default.memX, MySettings.Default.memIsprite, 4, 8, 21}, {saved.memX, saved.memIsprite, saved.memFlagsOffset, saved.memMapXoffset, saved.memMapYoffset})
+                 Assert.Equal({True, False, True, True, True}, {saved.TopMost, saved.Titlebar, saved.ExtHellAll, saved.rotate90, saved.SwapXY})
+                 Assert.Equal(0.85, saved.opacity)
 
-                     ' Swapped, the player stands at 150,40 in the section from 128,1; turned, his
-                     ' pixel moves from x,y to height-1-y,x.
-                     Assert.True(WaitFor(Function() main.ClientSize = New Size(256, 260) AndAlso CType(main.BackgroundImage, Bitmap).GetPixel(255 - 158, 90).ToArgb() = Color.Magenta.ToArgb()))
+                 ' Swapped, the player stands at 150,40 in the section from 128,1; turned, his
+                 ' pixel moves from x,y to height-1-y,x.
+                 Assert.True(WaitFor(Function() main.ClientSize = New Size(256, 260) AndAlso CType(main.BackgroundImage, Bitmap).GetPixel(255 - 158, 90).ToArgb() = Color.Magenta.ToArgb()))
 
-                     dlg = OpenSettings(main)
-                     dlg.chkTitlebar.Checked = True
-                     dlg.btnOk.PerformClick()
-                     Assert.Equal(FormBorderStyle.FixedSingle, main.FormBorderStyle)
-                     Assert.Equal(mapOnScreen, main.PointToScreen(Point.Empty))
-                 Finally
-                     [End](client)
-                 End Try
+                 dlg = OpenSettings(main)
+                 dlg.chkTitlebar.Checked = True
+                 dlg.btnOk.PerformClick()
+                 Assert.Equal(FormBorderStyle.FixedSingle, main.FormBorderStyle)
+                 Assert.Equal(mapOnScreen, main.PointToScreen(Point.Empty))
              End Sub)
     End Sub
 End Class
