@@ -14,5 +14,5 @@ int SetWindowLong(void *hwnd, int nIndex, uint32_t dwNewLong) { return 0; }
 void GetClassName(void *hWnd, char *lpClassName, int nMaxCount)
 {
     if (nMaxCount > 0)
-        lpClassName[0] = lpClassName[1] = 0;
+        lpClassName[0] = 0;
 }
