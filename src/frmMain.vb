@@ -365,6 +365,7 @@ Public Class frmMain
     Private Sub ZoneToolStripMenuItem_Click(sender As ToolStripMenuItem, e As EventArgs) Handles HellToolStripMenuItem.Click, HellExtendedToolStripMenuItem.Click, IceToolStripMenuItem.Click, FireToolStripMenuItem.Click, EarthToolStripMenuItem.Click, InnerHellToolStripMenuItem.Click
         If My.Settings.zone <> sender.Tag Then
             My.Settings.zone = sender.Tag
+            globmap.Dispose()
             globmap = My.Resources.ResourceManager.GetObject("_" & My.Settings.zone)
         End If
         updateMap()
@@ -382,6 +383,8 @@ Public Class frmMain
 
     Private Sub XToolStripMenuItem_Click(sender As ToolStripMenuItem, e As EventArgs) Handles X7ToolStripMenuItem.Click, X6ToolStripMenuItem.Click, X5ToolStripMenuItem.Click, X4ToolStripMenuItem.Click, X3ToolStripMenuItem.Click, X2ToolStripMenuItem.Click
         My.Settings.zoom = CInt(Val(sender.Text))
+        If BackgroundImage Is display Then BackgroundImage = Nothing
+        display.Dispose()
         display = New Bitmap(mapWidth * My.Settings.zoom, mapHeight * My.Settings.zoom)
         ClientSize = New Size(My.Settings.zoom * mapWidth, My.Settings.zoom * mapHeight)
 
@@ -418,6 +421,8 @@ Public Class frmMain
             My.Settings.zoom = Math.Max(My.Settings.zoom - 1, 2)
         End If
 
+        ' Let go of the picture before it is disposed; updateMap may have no position to draw another.
+        If BackgroundImage Is display Then BackgroundImage = Nothing
         display.Dispose()
         display = New Bitmap(mapWidth * My.Settings.zoom, mapHeight * My.Settings.zoom)
         ClientSize = New Size(My.Settings.zoom * mapWidth, My.Settings.zoom * mapHeight)

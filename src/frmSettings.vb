@@ -63,7 +63,7 @@ Public Class frmSettings
         My.Settings.ExtHellAll = chkExtHellAll.Checked
         My.Settings.rotate90 = chkRot.Checked
         My.Settings.SwapXY = chkSwapXY.Checked
-        My.Settings.opacity = opa(cmbOpacity.SelectedIndex)
+        If cmbOpacity.SelectedIndex >= 0 Then My.Settings.opacity = opa(cmbOpacity.SelectedIndex)
         ' Mono's bindings don't follow the settings' PropertyChanged, so the bound values are set here too.
         frmMain.Opacity = My.Settings.opacity
         frmMain.TopMost = My.Settings.TopMost

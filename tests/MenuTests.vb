@@ -44,8 +44,10 @@ Public Class MenuTests
     <Fact>
     Sub ZoomFromTheMenuAndTheWheelBetweenTwoAndFifteen()
         OnUi(Sub()
+                 Dim client = StartClient("moac", 100, 100)
                  Dim main As New MouseMain()
                  main.Show()
+                 Assert.True(WaitFor(Function() main.ClientSize = New Size(260, 260)))
                  main.X7ToolStripMenuItem.PerformClick()
                  Assert.Equal(New Size(455, 455), main.ClientSize)
                  main.ctMenu.Show(main, Point.Empty)
@@ -61,6 +63,12 @@ Public Class MenuTests
                  Next
                  Assert.Equal(15, MySettings.Default.zoom)
                  Assert.Equal(New Size(975, 975), main.ClientSize)
+
+                 ' With no position to read, the window still draws the picture that it shows.
+                 MoveTo(client, 0, 0)
+                 WaitFor(Function() False, 500)
+                 main.Mouse("Wheel", MouseButtons.None, 0, 0, -120)
+                 main.DrawToBitmap(New Bitmap(20, 20), New Rectangle(0, 0, 20, 20))
              End Sub)
     End Sub
 

@@ -45,6 +45,14 @@ Public Class SettingsTests
                  dlg.btnCancel.PerformClick()
                  Assert.False(dlg.Visible)
                  Assert.True(MySettings.Default.SwapXY)
+
+                 ' An opacity that the list lacks stays as it is.
+                 MySettings.Default.opacity = 0.5
+                 dlg = OpenSettings(main)
+                 Assert.Equal(-1, dlg.cmbOpacity.SelectedIndex)
+                 dlg.btnOk.PerformClick()
+                 Assert.False(dlg.Visible)
+                 Assert.Equal(0.5, New MySettings().opacity)
              End Sub)
     End Sub
 
