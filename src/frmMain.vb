@@ -13,7 +13,7 @@ Public Class frmMain
     Dim greenPents As New List(Of Point)
     Dim bluePents As New List(Of Point)
 
-    Dim yelloDrops As New List(Of Point)
+    Dim yellowDrops As New List(Of Point)
     Private ReadOnly drops As Integer() = {10120, 10121, 10122, 10123, 10124, 10125, 10126, 10127, 10128, 10129, 10130, 10131, 10132, 10133, 10134, 10135, 10136, 10137, 10138, 10139, 10140, 10141, 10142, 10143, 10144, 10145, 10146, 10147, 10148, 10149, 10150, 10151, 10152, 10153, 10154, 10155, 10156, 10157, 10158, 10159, 10190, 10191, 10192, 10193, 10194, 10195, 10196, 10197, 10198, 10199, 10220, 10221, 10222, 10223, 10224, 10225, 10226, 10227, 10228, 10229, 10250, 10251, 10252, 10253, 10254, 10255, 10256, 10257, 10258, 10259, 10280, 10281, 10282, 10283, 10284, 10285, 10286, 10287, 10288, 10289, 50004, 50022, 50025, 50122, 50123, 50124, 50125, 50126, 50141, 50335, 50336, 50337, 50510, 50512, 50513, 51084, 51086, 51617, 53001, 53002, 53003, 53004, 53005, 53006, 53007, 53013, 53019, 53025, 53026, 53027, 53028, 53029, 53030, 53031, 53032, 53033, 53034, 53035, 53036, 56006, 58100, 58104, 58102, 58106, 58107, 59771, 59772}
     Dim display As New Bitmap(CInt(mapWidth * My.Settings.zoom), CInt(mapHeight * My.Settings.zoom))
     Private ReadOnly stone As New Dictionary(Of Integer, Image) From {
@@ -89,7 +89,7 @@ Public Class frmMain
         redPents.Clear()
         greenPents.Clear()
         bluePents.Clear()
-        yelloDrops.Clear()
+        yellowDrops.Clear()
 
         For tilex = MemPos.X - 10 To MemPos.X + 10
             If Not isValidMapUnit(tilex) Then Continue For
@@ -136,7 +136,7 @@ Public Class frmMain
                 End Select
 
                 If drops.Contains(sprite) Then
-                    yelloDrops.Add(New Point(tilex, tiley))
+                    yellowDrops.Add(New Point(tilex, tiley))
                 End If
 
             Next
@@ -310,7 +310,7 @@ Public Class frmMain
         End If
         'draw yellowDrops
         If MemPos = New Point(mm.ReadInt32(My.Settings.memX, True), mm.ReadInt32(My.Settings.memX + 4, True)).SwapIf(My.Settings.SwapXY) Then
-            For Each pos As Point In yelloDrops
+            For Each pos As Point In yellowDrops
                 clone.SetPixel(pos.X, pos.Y, Color.FromArgb(-256))
             Next
         End If
