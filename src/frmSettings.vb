@@ -30,17 +30,17 @@ Public Class frmSettings
     End Sub
 
     Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
-        Dim imgX As Integer
+        Dim mapX As Integer
         Dim iSprite As Integer
         Dim flagsOff As Integer
         Dim offX As Integer
         Dim offY As Integer
-        Dim mbChanged As Boolean = False
+        Dim titlebarChanged As Boolean = False
 
         ' Any empty, non-numeric or out-of-range entry aborts here, before any setting is written,
         ' so the settings stay as they were and the dialog stays open.
         Try
-            imgX = Integer.Parse(txtMapX.Text)
+            mapX = Integer.Parse(txtMapX.Text)
             iSprite = Integer.Parse(txtiSprite.Text)
             flagsOff = Integer.Parse(txtFlags.Text)
             offX = Integer.Parse(txtOffsetX.Text)
@@ -50,7 +50,7 @@ Public Class frmSettings
             Return
         End Try
 
-        My.Settings.memX = imgX
+        My.Settings.memX = mapX
         My.Settings.memIsprite = iSprite
         My.Settings.memFlagsOffset = flagsOff
         My.Settings.memMapXoffset = offX
@@ -58,7 +58,7 @@ Public Class frmSettings
         My.Settings.TopMost = chkTopMost.Checked
         ' Compared before the overwrite below, so the main window's border is only rebuilt when
         ' the title bar option actually flips.
-        If (My.Settings.Titlebar <> chkTitlebar.Checked) Then mbChanged = True
+        If (My.Settings.Titlebar <> chkTitlebar.Checked) Then titlebarChanged = True
         My.Settings.Titlebar = chkTitlebar.Checked
         My.Settings.ExtHellAll = chkExtHellAll.Checked
         My.Settings.rotate90 = chkRot.Checked
@@ -68,7 +68,7 @@ Public Class frmSettings
         frmMain.Opacity = My.Settings.opacity
         frmMain.TopMost = My.Settings.TopMost
 
-        If mbChanged Then
+        If titlebarChanged Then
             frmMain.SuspendLayout()
             If (My.Settings.Titlebar) Then
                 Dim curr = frmMain.Location
