@@ -15,12 +15,12 @@ Module Extensions
     End Function
 
     <Extension()>
-    Public Function Name(altPP As Process) As String
+    Public Function Name(This As Process) As String
         Try
             ' Takes the title text before the first " - ", so "Notes.txt - Editor" gives
             ' "Notes.txt". If the title has no " - ", IndexOf gives -1 and Left throws, which the
             ' Catch turns into an empty string.
-            Return Left(altPP.MainWindowTitle, altPP.MainWindowTitle.IndexOf(" - "))
+            Return Left(This.MainWindowTitle, This.MainWindowTitle.IndexOf(" - "))
         Catch
             Return String.Empty
         End Try
@@ -71,11 +71,11 @@ Module Extensions
     End Function
 
     <Extension()>
-    Public Function GetWindowClass(pp As Process) As String
+    Public Function GetWindowClass(This As Process) As String
         ' The buffer and the count passed to GetClassName are both 256, so longer class names are
         ' cut to fit.
         Dim className As New System.Text.StringBuilder("", 256)
-        GetClassName(pp.MainWindowHandle(), className, 256)
+        GetClassName(This.MainWindowHandle(), className, 256)
         Return className.ToString()
     End Function
 
