@@ -295,23 +295,23 @@ Public Class frmMain
         End If
 
         Dim rect As New Rectangle(mapstartX, mapstartY, mapWidth, mapHeight)
-        Dim clone As New Bitmap(CType(globmap, Image))
+        Dim clone As New Bitmap(globmap)
         Static pentPulser As Integer = 0
 
         Dim SelectedTilePixel As Color = clone.GetPixel(MemPos.X, MemPos.Y)
         If SelectedTilePixel = Color.FromArgb(-65536) OrElse SelectedTilePixel = Color.FromArgb(-16711936) OrElse SelectedTilePixel = Color.FromArgb(-16776961) Then
             pentPulser += 1
             If pentPulser >= 6 Then
-                clone.SetPixel(MemPos.X, MemPos.Y, Color.FromArgb(-65281))
+                clone.SetPixel(MemPos.X, MemPos.Y, Color.Magenta)
                 pentPulser = 0
             End If
         Else
-            clone.SetPixel(MemPos.X, MemPos.Y, Color.FromArgb(-65281))
+            clone.SetPixel(MemPos.X, MemPos.Y, Color.Magenta)
         End If
         'draw yellowDrops
         If MemPos = New Point(mm.ReadInt32(My.Settings.memX, True), mm.ReadInt32(My.Settings.memX + 4, True)).SwapIf(My.Settings.SwapXY) Then
             For Each pos As Point In yellowDrops
-                clone.SetPixel(pos.X, pos.Y, Color.FromArgb(-256))
+                clone.SetPixel(pos.X, pos.Y, Color.Yellow)
             Next
         End If
 
